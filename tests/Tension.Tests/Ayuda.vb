@@ -1,0 +1,82 @@
+Imports System.IO
+Imports Mono.Data.Sqlite
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' What every test needs: a working folder holding the database at the path the program names,
+''' the main window opened as the program opens it, and answers to the message boxes it shows.
+''' </summary>
+Public Module Ayuda
+
+    Public Const BASE As String = "D:\BBDD\Access\tension_access.mdb"
+
+    ''' <summary>
+    ''' A new working folder with the schema's database holding the readings given as
+    ''' (date, sistolica, diastolica, pulsaciones, saturacion).
+    ''' </summary>
+    Public Sub NuevaBase(ParamArray lecturas As Object()())
+        Dim esquema As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "tension_access.sql"))
+        Environment.CurrentDirectory = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "tension-" & Guid.NewGuid().ToString("N"))).FullName
+        Using conexion As New SqliteConnection("Data Source=" & BASE)
+            conexion.Open()
+            Using orden As New SqliteCommand(esquema, conexion)
+                orden.ExecuteNonQuery()
+            End Using
+            For Each lectura In lecturas
+                Using orden As New SqliteCommand("INSERT INTO valores VALUES (?, ?, ?, ?, ?)", conexion)
+                    For Each valor In lectura
+                        ' A date is kept as the stand-in for Access keeps it: yyyy-MM-dd.
+                        If TypeOf valor Is Date Then
+                            valor = CDate(valor).ToString("yyyy-MM-dd")
+                        End If
+                        orden.Parameters.Add(New SqliteParameter With {.Value = valor})
+                    Next
+                    orden.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+    End Sub
+
+    Public Function Abrir() As Tension.Form1
+        Dim ventana As New Tension.Form1
+        ventana.Show()
+        ventana.Activate()
+        Esperar(300)
+        Return ventana
+    End Function
+
+    Public Sub Esperar(milisegundos As Integer)
+        Dim fin As Date = Date.Now.AddMilliseconds(milisegundos)
+        Do While Date.Now < fin
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Presses, in the message boxes that come next, the buttons given in order; the list gets
+    ''' each box's title as it is answered.
+    ''' </summary>
+    Public Function Responder(ParamArray botones As DialogResult()) As List(Of String)
+        Dim titulos As New List(Of String)
+        Dim vistas As New HashSet(Of Form)
+        Dim reloj As New Timer With {.Interval = 100}
+        AddHandler reloj.Tick,
+            Sub()
+                For Each caja As Form In Application.OpenForms
+                    If caja.Modal AndAlso vistas.Add(caja) Then
+                        titulos.Add(caja.Text)
+                        caja.Controls.OfType(Of Button).First(Function(b) b.Text = botones(titulos.Count - 1).ToString()).PerformClick()
+                        If titulos.Count = botones.Length Then
+                            reloj.Stop()
+                        End If
+                        Exit For
+                    End If
+                Next
+            End Sub
+        reloj.Start()
+        Return titulos
+    End Function
+
+End Module
