@@ -279,8 +279,6 @@ Public Class Form1
 
         If Me.conexion.State = ConnectionState.Open Then
             Me.conexion.Close()
-        Else
-            Me.conexion.Open()
         End If
         conexion.Open()
         ' Access Date() stores the day without a time, so every reading saved on the same day gets
@@ -303,10 +301,10 @@ Public Class Form1
         Me.adapter.Fill(dt)
         Me.DataGridView1.DataSource = dt
         Me.DataGridView1.ClearSelection()
-        ' AllowUserToAddRows is False, so there is no placeholder row and RowCount - 2 is the row
-        ' before the last. ClearSelection first leaves only this row highlighted under
-        ' FullRowSelect. With a single row the index is -1 and this throws.
-        Me.DataGridView1.CurrentCell = Me.DataGridView1.Rows(Me.DataGridView1.RowCount - 2).Cells(0)
+        ' AllowUserToAddRows is False, so there is no placeholder row and RowCount - 1 is the last
+        ' row, the reading just saved. ClearSelection first leaves only this row highlighted under
+        ' FullRowSelect.
+        Me.DataGridView1.CurrentCell = Me.DataGridView1.Rows(Me.DataGridView1.RowCount - 1).Cells(0)
         Me.DataGridView1.Refresh()
 
         Me.fecha_lbl.Visible = False
@@ -534,7 +532,7 @@ Public Class Form1
         ' Sistolica is marked at 13 or more and at 11 or less, so only 12 stays plain.
         ' Convert.ToInt32 rounds first, to even on ties: 12.5 becomes 12 and stays plain, while
         ' 12.6 becomes 13 and is marked.
-        If (Me.DataGridView1.Columns(e.ColumnIndex).Name = "sistolica") Then
+        If (Me.DataGridView1.Columns(e.ColumnIndex).DataPropertyName = "sistolica") Then
 
 
             ' Null and DBNull cells are skipped, since Convert throws on DBNull.
@@ -556,7 +554,7 @@ Public Class Form1
             End If
         End If
 
-        If (Me.DataGridView1.Columns(e.ColumnIndex).Name = "diastolica") Then
+        If (Me.DataGridView1.Columns(e.ColumnIndex).DataPropertyName = "diastolica") Then
 
 
             If e.Value IsNot Nothing AndAlso e.Value.GetType IsNot GetType(DBNull) Then
@@ -580,7 +578,7 @@ Public Class Form1
         End If
 
 
-        If (Me.DataGridView1.Columns(e.ColumnIndex).Name = "pulsaciones") Then
+        If (Me.DataGridView1.Columns(e.ColumnIndex).DataPropertyName = "pulsaciones") Then
 
 
             If e.Value IsNot Nothing AndAlso e.Value.GetType IsNot GetType(DBNull) Then
@@ -602,7 +600,7 @@ Public Class Form1
             End If
         End If
 
-        If (Me.DataGridView1.Columns(e.ColumnIndex).Name = "saturacion") Then
+        If (Me.DataGridView1.Columns(e.ColumnIndex).DataPropertyName = "saturacion") Then
 
 
             If e.Value IsNot Nothing AndAlso e.Value.GetType IsNot GetType(DBNull) Then

@@ -6,7 +6,9 @@ Namespace Global.System.Windows.Forms
 
     Public NotInheritable Class SendKeys
 
+        ''' <summary>Like Windows' SendWait, it lets the pending messages (repaints) run first.</summary>
         Public Shared Sub SendWait(keys As String)
+            Application.DoEvents()
             Dim ventana As Form = Form.ActiveForm
             Dim zona As Rectangle = If(ventana Is Nothing, Screen.PrimaryScreen.Bounds, ventana.Bounds)
             Dim imagen As New Bitmap(zona.Width, zona.Height)
