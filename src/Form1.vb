@@ -991,7 +991,7 @@ Public Class Form1
 
                     NWS.Range(cell).Select()
 
-                    If NWS.Cells.Value > 13 Or NWS.Cells.Value < 6 Then
+                    If IsNumeric(NWS.selection.Value) AndAlso (NWS.selection.Value > 13 Or NWS.selection.Value < 6) Then
 
                         NWS.selection.Font.ColorIndex = 3
 
