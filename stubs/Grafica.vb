@@ -165,8 +165,8 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             Using pincel As New SolidBrush(area.AxisX.TitleForeColor)
                 g.DrawString(area.AxisX.Title, If(area.AxisX.TitleFont, Me.Font), pincel, caja.Left + caja.Width / 2, caja.Bottom + 40)
             End Using
-            Using pincel As New SolidBrush(area.AxisY.TitleForeColor), vertical As New StringFormat(StringFormatFlags.DirectionVertical)
-                g.DrawString(area.AxisY.Title, If(area.AxisY.TitleFont, Me.Font), pincel, 10, caja.Top + caja.Height / 2, vertical)
+            Using pincel As New SolidBrush(area.AxisY.TitleForeColor)
+                g.DrawString(area.AxisY.Title, If(area.AxisY.TitleFont, Me.Font), pincel, 0, caja.Top + caja.Height / 2)
             End Using
             Dim minimo As Double = area.AxisY.Minimum
             Dim maximo As Double = area.AxisY.Maximum
