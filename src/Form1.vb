@@ -735,7 +735,7 @@ Public Class Form1
 
             Try
 
-                Dim ApiURL As String = "https://NiceApi.net/API"
+                Dim ApiURL As String = My.Settings.ApiURL
 
                 Dim request As System.Net.HttpWebRequest = TryCast(System.Net.WebRequest.Create(ApiURL), System.Net.HttpWebRequest)
 
@@ -794,7 +794,7 @@ Public Class Form1
                     ' STARTTLS.
                     .Port = 587 'Puerto del servidor SMTP de gmail
 
-                    .Host = "smtp.gmail.com" 'DNS del servidor SMTP de gmail
+                    .Host = My.Settings.SmtpHost 'DNS del servidor SMTP de gmail
 
                     .Credentials = New Net.NetworkCredential(username, password) 'Credenciales del servidor SMTP de gmail
 

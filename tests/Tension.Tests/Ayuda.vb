@@ -42,6 +42,10 @@ Public Module Ayuda
         Dim ventana As New Tension.Form1
         ventana.Show()
         ventana.Activate()
+        Dim fin As Date = Date.Now.AddSeconds(5)
+        Do Until Form.ActiveForm Is ventana OrElse Date.Now > fin
+            Esperar(50)
+        Loop
         Esperar(300)
         Return ventana
     End Function
@@ -54,23 +58,23 @@ Public Module Ayuda
         Loop
     End Sub
 
+    Private reloj As Timer
+
     ''' <summary>
     ''' Presses, in the message boxes that come next, the buttons given in order; the list gets
-    ''' each box's title as it is answered.
+    ''' each box's title as it is answered. A new call takes the place of the one before.
     ''' </summary>
     Public Function Responder(ParamArray botones As DialogResult()) As List(Of String)
         Dim titulos As New List(Of String)
         Dim vistas As New HashSet(Of Form)
-        Dim reloj As New Timer With {.Interval = 100}
+        reloj?.Stop()
+        reloj = New Timer With {.Interval = 100}
         AddHandler reloj.Tick,
             Sub()
                 For Each caja As Form In Application.OpenForms
-                    If caja.Modal AndAlso vistas.Add(caja) Then
+                    If titulos.Count < botones.Length AndAlso caja.Modal AndAlso vistas.Add(caja) Then
                         titulos.Add(caja.Text)
                         caja.Controls.OfType(Of Button).First(Function(b) b.Text = botones(titulos.Count - 1).ToString()).PerformClick()
-                        If titulos.Count = botones.Length Then
-                            reloj.Stop()
-                        End If
                         Exit For
                     End If
                 Next
@@ -78,5 +82,11 @@ Public Module Ayuda
         reloj.Start()
         Return titulos
     End Function
+
+    ''' <summary>Points the program's settings at the servers' stand-ins on this machine.</summary>
+    Public Sub ApuntarALosServidores()
+        Tension.My.MySettings.Default("ApiURL") = "http://localhost:" & Servidores.PUERTO_API & "/API"
+        Tension.My.MySettings.Default("SmtpHost") = "localhost"
+    End Sub
 
 End Module
