@@ -10,6 +10,7 @@ Imports Mono.Data.Sqlite
 Public Module Ayuda
 
     Public Const BASE As String = "D:\BBDD\Access\tension_access.mdb"
+    Public Const CAPTURA As String = "D:\Documentos\Escaneados\Informe_medico_infarto_2019\Tensión\tension.png"
 
     ''' <summary>
     ''' A new working folder with the schema's database holding the readings given as
@@ -48,6 +49,31 @@ Public Module Ayuda
         Loop
         Esperar(300)
         Return ventana
+    End Function
+
+    ''' <summary>Fills the four boxes, as a user types them.</summary>
+    Public Sub Escribir(ventana As Tension.Form1, sistolica As String, diastolica As String, pulso As String, saturacion As String)
+        ventana.sistolica_tb.Text = sistolica
+        ventana.diastolica_tb.Text = diastolica
+        ventana.pulso_tb.Text = pulso
+        ventana.saturacion_tb.Text = saturacion
+    End Sub
+
+    Public Function Cajas(ventana As Tension.Form1) As String()
+        Return {ventana.sistolica_tb.Text, ventana.diastolica_tb.Text, ventana.pulso_tb.Text, ventana.saturacion_tb.Text}
+    End Function
+
+    ''' <summary>What the action writes on standard output.</summary>
+    Public Function Consola(accion As Action) As String
+        Dim salida As New StringWriter
+        Dim anterior = Console.Out
+        Console.SetOut(salida)
+        Try
+            accion()
+        Finally
+            Console.SetOut(anterior)
+        End Try
+        Return salida.ToString()
     End Function
 
     Public Sub Esperar(milisegundos As Integer)

@@ -20,7 +20,6 @@ End Class
 Public Class Envio
     Implements IClassFixture(Of ServidoresEnMarcha)
 
-    Friend Const CAPTURA As String = "D:\Documentos\Escaneados\Informe_medico_infarto_2019\Tensión\tension.png"
     Private ReadOnly carpeta As String
 
     Public Sub New(servidores As ServidoresEnMarcha)
@@ -32,15 +31,8 @@ Public Class Envio
         NuevaBase({#12/10/2026#, 12.0, 7.0, 70.0, 97.0})
         ApuntarALosServidores()
         Dim ventana = Abrir()
-        ventana.sistolica_tb.Text = "12.5"
-        ventana.diastolica_tb.Text = "7.5"
-        ventana.pulso_tb.Text = "68"
-        ventana.saturacion_tb.Text = "97"
+        Escribir(ventana, "12.5", "7.5", "68", "97")
         Return ventana
-    End Function
-
-    Friend Shared Function Vacias(ventana As Tension.Form1) As Boolean
-        Return {ventana.sistolica_tb, ventana.diastolica_tb, ventana.pulso_tb, ventana.saturacion_tb}.All(Function(caja) caja.Text = "")
     End Function
 
     Private Function Guardados(nombre As String) As String()
@@ -60,7 +52,7 @@ Public Class Envio
         Assert.StartsWith("34600000000" & vbCrLf & "Tensión de hoy de Juan", mensaje)
         Assert.Contains("SISTÓLICA: 12.5" & vbCrLf & " DIASTÓLICA: 7.5" & vbCrLf & " PULSACIONES: 68" & vbCrLf & " SATURACIÓN: 97", mensaje)
         Assert.True(File.Exists(CAPTURA))
-        Assert.True(Vacias(ventana))
+        Assert.Equal({"", "", "", ""}, Cajas(ventana))
         ventana.Close()
     End Sub
 
@@ -79,7 +71,7 @@ Public Class Envio
         correo = correo.Replace(vbCrLf, "")
         Assert.Contains(Convert.ToBase64String(Encoding.UTF8.GetBytes("<strong>Esta es la tensión arterial de hoy de Juan</strong>")), correo)
         Assert.Contains(Convert.ToBase64String(File.ReadAllBytes(CAPTURA)), correo)
-        Assert.True(Vacias(ventana))
+        Assert.Equal({"", "", "", ""}, Cajas(ventana))
         ventana.Close()
     End Sub
 
@@ -95,7 +87,7 @@ Public Class Envio
         Assert.True(File.Exists("tension.png"))
         Assert.True(File.Exists(CAPTURA))
         Assert.Equal(correos, Guardados("correo").Length)
-        Assert.True(Vacias(ventana))
+        Assert.Equal({"", "", "", ""}, Cajas(ventana))
         ventana.Close()
     End Sub
 
@@ -106,19 +98,12 @@ Public Class EnvioSinServidores
     <Fact>
     Public Sub ElWhatsappEscribeElFalloYElCorreoLoAvisa()
         Dim ventana = Envio.Preparar()
-        Dim consola As New StringWriter
-        Dim anterior = Console.Out
-        Console.SetOut(consola)
         ventana.whatsapp_cbox.Checked = True
         Dim titulos = Responder(DialogResult.OK)
-        Try
-            ventana.captura_btn.PerformClick()
-        Finally
-            Console.SetOut(anterior)
-        End Try
+        Dim salida = Consola(Sub() ventana.captura_btn.PerformClick())
         Assert.Empty(titulos)
-        Assert.Contains("refused", consola.ToString())
-        Assert.True(Envio.Vacias(ventana))
+        Assert.Contains("refused", salida)
+        Assert.Equal({"", "", "", ""}, Cajas(ventana))
 
         ventana.whatsapp_cbox.Checked = False
         titulos = Responder(DialogResult.Yes, DialogResult.OK)

@@ -11,17 +11,12 @@ Public Class Excel
     ''' <summary>Runs PASAR A EXCEL, answering the boxes; gives its result and what it printed.</summary>
     Private Shared Function Exportar(ByRef salida As String, ParamArray botones As DialogResult()) As List(Of String)
         Dim ventana = Abrir()
-        Dim consola As New StringWriter
-        Dim anterior = Console.Out
-        Console.SetOut(consola)
         Dim titulos = Responder(botones)
         Try
-            titulos.Insert(0, ventana.DataGridAExcel(ventana.DataGridView1).ToString())
+            salida = Consola(Sub() titulos.Insert(0, ventana.DataGridAExcel(ventana.DataGridView1).ToString()))
         Finally
-            Console.SetOut(anterior)
             ventana.Close()
         End Try
-        salida = consola.ToString()
         Return titulos
     End Function
 

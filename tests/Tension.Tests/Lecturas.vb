@@ -2,27 +2,14 @@ Imports System.IO
 
 Public Class Lecturas
 
-    Private Const CAPTURA As String = "D:\Documentos\Escaneados\Informe_medico_infarto_2019\Tensión\tension.png"
-
     ''' <summary>A click on the content of a cell of the row, as the grid raises it.</summary>
     Private Shared Sub Clicar(ventana As Tension.Form1, fila As Integer)
         GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
             Invoke(ventana.DataGridView1, {New DataGridViewCellEventArgs(1, fila)})
     End Sub
 
-    Private Shared Sub Escribir(ventana As Tension.Form1, sistolica As String, diastolica As String, pulso As String, saturacion As String)
-        ventana.sistolica_tb.Text = sistolica
-        ventana.diastolica_tb.Text = diastolica
-        ventana.pulso_tb.Text = pulso
-        ventana.saturacion_tb.Text = saturacion
-    End Sub
-
     Private Shared Function Fila(ventana As Tension.Form1, i As Integer) As Object()
         Return ventana.DataGridView1.Rows(i).Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value).ToArray()
-    End Function
-
-    Private Shared Function Cajas(ventana As Tension.Form1) As String()
-        Return {ventana.sistolica_tb.Text, ventana.diastolica_tb.Text, ventana.pulso_tb.Text, ventana.saturacion_tb.Text}
     End Function
 
     <Fact>
