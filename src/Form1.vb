@@ -981,9 +981,10 @@ Public Class Form1
 
             NWS.Range("A2:A1048576").Font.ColorIndex = 9
 
-            For ii = 1 To (intFilas - 1)
+            ' The data rows are 2 to intFilas + 1, under the header row.
+            For ii = 2 To (intFilas + 1)
 
-                For j = 1 To (intColumnas - 1)
+                For j = 1 To intColumnas
 
                     ' Chr(64 + j) maps j = 1 to "A" and 2 to "B"; letter addressing of this kind
                     ' reaches only columns A to Z.
@@ -991,9 +992,9 @@ Public Class Form1
 
                     NWS.Range(cell).Select()
 
-                    If IsNumeric(NWS.selection.Value) AndAlso (NWS.selection.Value > 13 Or NWS.selection.Value < 6) Then
+                    If IsNumeric(MiAppEXCEL.Selection.Value) AndAlso (MiAppEXCEL.Selection.Value > 13 Or MiAppEXCEL.Selection.Value < 6) Then
 
-                        NWS.selection.Font.ColorIndex = 3
+                        MiAppEXCEL.Selection.Font.ColorIndex = 3
 
                     End If
 
@@ -1029,10 +1030,10 @@ Public Class Form1
 
             Else
 
-                ' On No the file is only opened for reading. If archivo does not exist this
-                ' throws, the Catch reports it, and the function returns False without showing
-                ' Excel.
-                IO.File.OpenRead(archivo)
+                ' On No the file is only opened for reading and closed again. If archivo does not
+                ' exist this throws, the Catch reports it, and the function returns False without
+                ' showing Excel.
+                IO.File.OpenRead(archivo).Dispose()
 
             End If
 
@@ -1051,6 +1052,8 @@ Public Class Form1
         Catch ex As Exception
 
             MessageBox.Show(ex.Message, "ERROR AL EXPORTAR A EXCEL", MessageBoxButtons.OK, MessageBoxIcon.Error)
+
+            MiAppEXCEL.Quit()
 
             Return False
 

@@ -23,6 +23,18 @@ Public Class Application
         End Get
     End Property
 
+    ''' <summary>What was last selected on the active sheet: the one added last.</summary>
+    Public ReadOnly Property Selection As Object
+        Get
+            Return Me.Workbooks.Last().Worksheets.Last().Selection
+        End Get
+    End Property
+
+    ''' <summary>Closes every workbook without saving.</summary>
+    Public Sub Quit()
+        Me.Workbooks.Clear()
+    End Sub
+
     Public Property Visible As Boolean
         Get
             Return Me.mostrada
@@ -96,7 +108,7 @@ Public Class Worksheet
     Friend ReadOnly celdas As New Dictionary(Of Tuple(Of Integer, Integer), Celda)
 
     Public Property Name As String = "Hoja1"
-    Public Property Selection As Range
+    Friend Property Selection As Range
 
     Public ReadOnly Property Cells As Range
         Get

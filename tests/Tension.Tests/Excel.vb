@@ -27,9 +27,9 @@ Public Class Excel
         File.WriteAllText(ARCHIVO, "anterior")
         Dim esperada = {
             String.Join(vbTab, "   FECHA   ", "  SISTÓLICA  ", "  DIASTÓLICA  ", "  PULSACIONES  ", "  SATURACIÓN  "),
-            String.Join(vbTab, #12/10/2026#, "*" & 14.0 & "*", "*" & 5.5 & "*", "*" & 70.0 & "*", 97.0),
-            String.Join(vbTab, #12/11/2026#, 12.0, 7.0, 65.0, 95.0),
-            String.Join(vbTab, #12/12/2026#, 15.0, 8.0, 61.0, 99.0)}
+            String.Join(vbTab, #12/10/2026#, "*" & 14.0 & "*", "*" & 5.5 & "*", "*70*", "*97*"),
+            String.Join(vbTab, #12/11/2026#, 12.0, 7.0, "*65*", "*95*"),
+            String.Join(vbTab, #12/12/2026#, "*15*", 8.0, "*61*", "*99*")}
 
         Dim titulos = Exportar(salida, DialogResult.Yes)
 
