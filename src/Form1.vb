@@ -764,8 +764,7 @@ Public Class Form1
 
             Catch ex As Exception
 
-                ' Failures go only to the console; the user gets no message box.
-                Console.WriteLine(ex.Message)
+                MessageBox.Show("Error: " + ex.Message, " MENSAJE DE WHATSAPP ", MessageBoxButtons.OK)
 
             End Try
 
@@ -841,6 +840,10 @@ Public Class Form1
                     MessageBox.Show("Error: " + ex.Message, "Falló al enviar el correo", MessageBoxButtons.OK)
 
                 End Try
+
+                ' Releases the attached capture, so the next capture can overwrite it.
+                Email.Dispose()
+                Adjuntotension.Dispose()
 
             Else
 

@@ -71,6 +71,7 @@ Public Class Envio
         correo = correo.Replace(vbCrLf, "")
         Assert.Contains(Convert.ToBase64String(Encoding.UTF8.GetBytes("<strong>Esta es la tensión arterial de hoy de Juan</strong>")), correo)
         Assert.Contains(Convert.ToBase64String(File.ReadAllBytes(CAPTURA)), correo)
+        File.Open(CAPTURA, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
         Assert.Equal({"", "", "", ""}, Cajas(ventana))
         ventana.Close()
     End Sub
@@ -96,13 +97,12 @@ End Class
 Public Class EnvioSinServidores
 
     <Fact>
-    Public Sub ElWhatsappEscribeElFalloYElCorreoLoAvisa()
+    Public Sub ElWhatsappYElCorreoAvisanDelFallo()
         Dim ventana = Envio.Preparar()
         ventana.whatsapp_cbox.Checked = True
         Dim titulos = Responder(DialogResult.OK)
-        Dim salida = Consola(Sub() ventana.captura_btn.PerformClick())
-        Assert.Empty(titulos)
-        Assert.Contains("refused", salida)
+        ventana.captura_btn.PerformClick()
+        Assert.Equal({" MENSAJE DE WHATSAPP "}, titulos)
         Assert.Equal({"", "", "", ""}, Cajas(ventana))
 
         ventana.whatsapp_cbox.Checked = False
