@@ -71,7 +71,7 @@ Public Class Form1
         Catch ex As OleDb.OleDbException
             ' Only OleDb errors are caught here. On failure the form takes the colour from
             ' My.Settings instead of LightSalmon.
-            MsgBox("ERROR: IMPOSIBLE REALIZAR LA CONEXIÓN A [" & Me.conexion.Database & "]", MsgBoxStyle.Critical, MessageBoxButtons.OK)
+            MsgBox("ERROR: IMPOSIBLE REALIZAR LA CONEXIÓN A [" & Me.conexion.Database & "]", MsgBoxStyle.Critical)
             Me.BackColor = My.Settings.ColorFormulario1
         End Try
 
@@ -120,9 +120,8 @@ Public Class Form1
         Me.sistomaxSQL = New OleDb.OleDbCommand("SELECT MAX(sistolica)FROM valores", conexion)
         Me.lee = Me.sistomaxSQL.ExecuteReader
         lee.Read()
-        ' MAX over an empty table returns NULL, and assigning that DBNull to a Decimal throws, so
-        ' these summaries need at least one row in valores.
-        valor1 = lee(0)
+        ' MAX over an empty table returns NULL, which these summaries show as 0.
+        valor1 = If(IsDBNull(lee(0)), 0, lee(0))
         Me.sistmax_lbl.Text = "MÁXIMO VALOR: " & valor1
 
         If conexion.State = ConnectionState.Open Then
@@ -134,7 +133,7 @@ Public Class Form1
         Me.sistominSQL = New OleDb.OleDbCommand("SELECT MIN(sistolica)FROM valores", conexion)
         Me.lee4 = Me.sistominSQL.ExecuteReader
         Me.lee4.Read()
-        valor5 = Me.lee4(0)
+        valor5 = If(IsDBNull(Me.lee4(0)), 0, Me.lee4(0))
         Me.sistomin_lbl.Text = "MÍNIMO VALOR: " & Me.valor5
 
         If conexion.State = ConnectionState.Open Then
@@ -147,7 +146,7 @@ Public Class Form1
         Me.sistomedSQL = New OleDb.OleDbCommand("SELECT ROUND(AVG(sistolica),2) FROM valores", conexion)
         Me.lee8 = Me.sistomedSQL.ExecuteReader
         Me.lee8.Read()
-        Me.valor9 = Me.lee8(0)
+        Me.valor9 = If(IsDBNull(Me.lee8(0)), 0, Me.lee8(0))
         Me.MedSisto_lbl.Text = "MEDIA: " & Me.valor9
 
         ' DIASTOLICAS
@@ -160,7 +159,7 @@ Public Class Form1
         Me.diastmaxSQL = New OleDb.OleDbCommand("SELECT MAX(diastolica)FROM valores", conexion)
         Me.lee1 = Me.diastmaxSQL.ExecuteReader
         lee1.Read()
-        valor2 = lee1(0)
+        valor2 = If(IsDBNull(lee1(0)), 0, lee1(0))
         Me.diast_lbl.Text = "MÁXIMO VALOR: " & valor2
 
         If conexion.State = ConnectionState.Open Then
@@ -172,7 +171,7 @@ Public Class Form1
         Me.diastminSQL = New OleDb.OleDbCommand("SELECT MIN(diastolica)FROM valores", conexion)
         Me.lee5 = Me.diastminSQL.ExecuteReader
         lee5.Read()
-        valor6 = lee5(0)
+        valor6 = If(IsDBNull(lee5(0)), 0, lee5(0))
         Me.diastomin_lbl.Text = "MÍNIMO VALOR: " & valor6
 
         If conexion.State = ConnectionState.Open Then
@@ -184,7 +183,7 @@ Public Class Form1
         Me.diastomedSQL = New OleDb.OleDbCommand("SELECT ROUND(AVG(diastolica),2) FROM valores", conexion)
         Me.lee9 = Me.diastomedSQL.ExecuteReader
         lee9.Read()
-        Me.valor10 = Me.lee9(0)
+        Me.valor10 = If(IsDBNull(Me.lee9(0)), 0, Me.lee9(0))
         Me.medDia_lbl.Text = "MEDIA: " & valor10
 
         ' SATURACIONES
@@ -199,7 +198,7 @@ Public Class Form1
         lee2.Read()
         ' valor3, valor4, valor7 and valor8 are Integer, so a fractional saturation or pulse is
         ' rounded to a whole number when assigned.
-        valor3 = lee2(0)
+        valor3 = If(IsDBNull(lee2(0)), 0, lee2(0))
         Me.satur_lbl.Text = "MÁXIMO VALOR: " & valor3
 
         If conexion.State = ConnectionState.Open Then
@@ -211,7 +210,7 @@ Public Class Form1
         Me.saturminSQL = New OleDb.OleDbCommand("SELECT MIN(saturacion)FROM valores", conexion)
         Me.lee6 = Me.saturminSQL.ExecuteReader
         lee6.Read()
-        valor7 = Me.lee6(0)
+        valor7 = If(IsDBNull(Me.lee6(0)), 0, Me.lee6(0))
         Me.satmin_lbl.Text = "MÍNIMO VALOR: " & valor7
 
         If conexion.State = ConnectionState.Open Then
@@ -224,7 +223,7 @@ Public Class Form1
         Me.saturmedSQL = New OleDb.OleDbCommand("SELECT ROUND(AVG(saturacion)) FROM valores", conexion)
         Me.lee10 = Me.saturmedSQL.ExecuteReader
         Me.lee10.Read()
-        Me.valor11 = Me.lee10(0)
+        Me.valor11 = If(IsDBNull(Me.lee10(0)), 0, Me.lee10(0))
         Me.Medsat_lbl.Text = "MEDIA: " & Me.valor11
 
         ' PULSACIONES
@@ -237,7 +236,7 @@ Public Class Form1
         Me.pulsamaxSQL = New OleDb.OleDbCommand("SELECT MAX(pulsaciones)FROM valores", conexion)
         Me.lee3 = Me.pulsamaxSQL.ExecuteReader
         lee3.Read()
-        valor4 = lee3(0)
+        valor4 = If(IsDBNull(lee3(0)), 0, lee3(0))
         Me.pulsa_lbl.Text = "MÁXIMO VALOR: " & valor4
 
         If conexion.State = ConnectionState.Open Then
@@ -249,7 +248,7 @@ Public Class Form1
         Me.pulsaminSQL = New OleDb.OleDbCommand("SELECT MIN(pulsaciones)FROM valores", conexion)
         Me.lee7 = Me.pulsaminSQL.ExecuteReader
         Me.lee7.Read()
-        Me.valor8 = Me.lee7(0)
+        Me.valor8 = If(IsDBNull(Me.lee7(0)), 0, Me.lee7(0))
         Me.pulsomin_lbl.Text = "MÍNIMO VALOR: " & valor8
 
         If conexion.State = ConnectionState.Open Then
@@ -261,7 +260,7 @@ Public Class Form1
         Me.pulsomedSQL = New OleDb.OleDbCommand("SELECT ROUND(AVG(pulsaciones)) FROM valores", conexion)
         Me.lee11 = Me.pulsomedSQL.ExecuteReader
         Me.lee11.Read()
-        Me.valor12 = Me.lee11(0)
+        Me.valor12 = If(IsDBNull(Me.lee11(0)), 0, Me.lee11(0))
         Me.MedPuls_lbl.Text = "MEDIA: " & Me.valor12
 
     End Sub
@@ -282,8 +281,7 @@ Public Class Form1
         End If
         conexion.Open()
         ' Access Date() stores the day without a time, so every reading saved on the same day gets
-        ' the same fecha. The UPDATE and DELETE that match on fecha act on all of that day's rows
-        ' together.
+        ' the same fecha. The UPDATE and DELETE therefore match the selected row's values as well.
         Me.insertaSQL = New OleDb.OleDbCommand("insert into valores (fecha, sistolica, diastolica, pulsaciones, saturacion) values (Date(), ?, ?, ?, ? );", conexion)
         ' OleDb binds ? placeholders by position, not by name, so these four calls must follow the
         ' INSERT's column order. Val reads up to the first character that is not numeric and
@@ -507,11 +505,14 @@ Public Class Form1
 
     Private Sub DataGridView1_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
 
+        ' A click on a column header's text comes with row -1.
+        If e.RowIndex < 0 Then Exit Sub
+
         conexion.Close()
         conexion.Open()
 
         ' Showing fecha_tb marks the clicked reading as the target of MODIFICAR and BORRAR, which
-        ' find the row only by this date.
+        ' find the row by this date and the selected row's values.
         Me.fecha_lbl.Visible = True
         Me.fecha_tb.Visible = True
         ' A date's ToString uses the current culture, and modificar and borrar parse it back with
@@ -629,15 +630,18 @@ Public Class Form1
         End If
 
 
-        Me.modificarSQL = New OleDb.OleDbCommand("UPDATE valores SET sistolica=?, diastolica=?, pulsaciones=?, saturacion=? WHERE fecha=? ;", conexion)
+        Me.modificarSQL = New OleDb.OleDbCommand("UPDATE valores SET sistolica=?, diastolica=?, pulsaciones=?, saturacion=? WHERE fecha=? AND sistolica=? AND diastolica=? AND pulsaciones=? AND saturacion=? ;", conexion)
         Me.modificarSQL.Parameters.AddWithValue("?", Val(Me.sistolica_tb.Text))
         Me.modificarSQL.Parameters.AddWithValue("?", Val(Me.diastolica_tb.Text))
         Me.modificarSQL.Parameters.AddWithValue("?", Val(Me.pulso_tb.Text))
         Me.modificarSQL.Parameters.AddWithValue("?", Val(Me.saturacion_tb.Text))
         ' This fifth parameter fills WHERE fecha=?, so it must come after the four SET values.
         ' CDate parses with the current culture; empty or unparsable text throws here, before the
-        ' UPDATE runs.
+        ' UPDATE runs. The selected row's old values follow, so other readings of that day stay.
         Me.modificarSQL.Parameters.AddWithValue("?", CDate(Me.fecha_tb.Text))
+        For c As Integer = 1 To 4
+            Me.modificarSQL.Parameters.AddWithValue("?", Me.DataGridView1.CurrentRow.Cells(c).Value)
+        Next
 
         If Me.conexion.State <> ConnectionState.Open Then
             Me.conexion.Open()
@@ -667,10 +671,13 @@ Public Class Form1
     Private Sub borrar_btn_Click(sender As Object, e As EventArgs) Handles borrar_btn.Click
 
 
-        Me.borrarSQL = New OleDb.OleDbCommand("DELETE * FROM valores WHERE fecha= ? ;", conexion)
+        Me.borrarSQL = New OleDb.OleDbCommand("DELETE * FROM valores WHERE fecha= ? AND sistolica=? AND diastolica=? AND pulsaciones=? AND saturacion=? ;", conexion)
         ' fecha_tb is filled only by clicking a grid row. When it is empty, CDate throws and
-        ' nothing is deleted.
+        ' nothing is deleted. The selected row's values keep the other readings of that day.
         Me.borrarSQL.Parameters.AddWithValue("?", CDate(Me.fecha_tb.Text))
+        For c As Integer = 1 To 4
+            Me.borrarSQL.Parameters.AddWithValue("?", Me.DataGridView1.CurrentRow.Cells(c).Value)
+        Next
         ' Open requires the connection to be closed at this point.
         Me.conexion.Open()
         Me.borrarSQL.ExecuteNonQuery()

@@ -1,4 +1,4 @@
--- Table valores of tension_access.mdb; the program finds a reading by its date (fecha).
+-- Table valores of tension_access.mdb; the program finds a reading by its date and values.
 CREATE TABLE valores (
     fecha DATETIME,
     sistolica DOUBLE,

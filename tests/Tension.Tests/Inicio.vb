@@ -24,4 +24,15 @@ Public Class Inicio
         Assert.True(ventana.IsDisposed)
     End Sub
 
+    <Fact>
+    Public Sub AbreConLaTablaVaciaYSusResumenesACero()
+        NuevaBase()
+        Dim ventana = Abrir()
+
+        Assert.Equal(0, ventana.DataGridView1.RowCount)
+        Assert.Equal({"MÁXIMO VALOR: 0", "MÍNIMO VALOR: 0", "MEDIA: 0"},
+                     {ventana.satur_lbl.Text, ventana.satmin_lbl.Text, ventana.Medsat_lbl.Text})
+        ventana.Close()
+    End Sub
+
 End Class

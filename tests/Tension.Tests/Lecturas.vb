@@ -2,8 +2,9 @@ Imports System.IO
 
 Public Class Lecturas
 
-    ''' <summary>A click on the content of a cell of the row, as the grid raises it.</summary>
+    ''' <summary>A click on the content of a cell of the row, as the grid raises it after making the cell current.</summary>
     Private Shared Sub Clicar(ventana As Tension.Form1, fila As Integer)
+        ventana.DataGridView1.CurrentCell = ventana.DataGridView1.Rows(fila).Cells(1)
         GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
             Invoke(ventana.DataGridView1, {New DataGridViewCellEventArgs(1, fila)})
     End Sub
@@ -51,6 +52,10 @@ Public Class Lecturas
         NuevaBase({#12/10/2026#, 12.0, 7.0, 70.0, 97.0}, {#12/11/2026#, 11.5, 6.5, 65.0, 95.0})
         Dim ventana = Abrir()
 
+        ' .NET's grid raises a click on a column header's text with row -1; Mono's raises none.
+        GetType(Tension.Form1).GetMethod("DataGridView1_CellContentClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+            Invoke(ventana, {ventana.DataGridView1, New DataGridViewCellEventArgs(1, -1)})
+        Assert.False(ventana.fecha_tb.Visible)
         Clicar(ventana, 1)
 
         Assert.Equal({"11.5", "6.5", "65", "95"}, Cajas(ventana))
@@ -60,30 +65,32 @@ Public Class Lecturas
     End Sub
 
     <Fact>
-    Public Sub ModificarReescribeLaLecturaDeLaFechaMostrada()
-        NuevaBase({#12/10/2026#, 12.0, 7.0, 70.0, 97.0}, {#12/11/2026#, 11.5, 6.5, 65.0, 95.0})
+    Public Sub ModificarReescribeSoloLaLecturaClicada()
+        NuevaBase({#12/10/2026#, 12.0, 7.0, 70.0, 97.0}, {#12/10/2026#, 13.0, 8.0, 72.0, 96.0}, {#12/11/2026#, 11.5, 6.5, 65.0, 95.0})
         Dim ventana = Abrir()
-        Clicar(ventana, 0)
+        Clicar(ventana, 1)
         ventana.sistolica_tb.Text = "15"
 
         ventana.modificar_btn.PerformClick()
 
-        Assert.Equal(New Object() {#12/10/2026#, 15.0, 7.0, 70.0, 97.0}, Fila(ventana, 0))
-        Assert.Equal(New Object() {#12/11/2026#, 11.5, 6.5, 65.0, 95.0}, Fila(ventana, 1))
+        Assert.Equal(New Object() {#12/10/2026#, 12.0, 7.0, 70.0, 97.0}, Fila(ventana, 0))
+        Assert.Equal(New Object() {#12/10/2026#, 15.0, 8.0, 72.0, 96.0}, Fila(ventana, 1))
+        Assert.Equal(New Object() {#12/11/2026#, 11.5, 6.5, 65.0, 95.0}, Fila(ventana, 2))
         Assert.Equal({"", "", "", ""}, Cajas(ventana))
         ventana.Close()
     End Sub
 
     <Fact>
-    Public Sub BorrarQuitaLaLecturaDeLaFechaMostrada()
-        NuevaBase({#12/10/2026#, 12.0, 7.0, 70.0, 97.0}, {#12/11/2026#, 11.5, 6.5, 65.0, 95.0})
+    Public Sub BorrarQuitaSoloLaLecturaClicada()
+        NuevaBase({#12/10/2026#, 12.0, 7.0, 70.0, 97.0}, {#12/10/2026#, 13.0, 8.0, 72.0, 96.0}, {#12/11/2026#, 11.5, 6.5, 65.0, 95.0})
         Dim ventana = Abrir()
         Clicar(ventana, 0)
 
         ventana.borrar_btn.PerformClick()
 
-        Assert.Equal(1, ventana.DataGridView1.RowCount)
-        Assert.Equal(#12/11/2026#, Fila(ventana, 0)(0))
+        Assert.Equal(New Object() {#12/10/2026#, 13.0, 8.0, 72.0, 96.0}, Fila(ventana, 0))
+        Assert.Equal(#12/11/2026#, Fila(ventana, 1)(0))
+        Assert.Equal(2, ventana.DataGridView1.RowCount)
         ventana.Close()
     End Sub
 
