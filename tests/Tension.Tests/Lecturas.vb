@@ -2,11 +2,18 @@ Imports System.IO
 
 Public Class Lecturas
 
-    ''' <summary>A click on the content of a cell of the row, as the grid raises it after making the cell current.</summary>
+    ''' <summary>
+    ''' A click on the content of a cell of the row, as the grid raises it after making the cell
+    ''' current.
+    ''' </summary>
     Private Shared Sub Clicar(ventana As Tension.Form1, fila As Integer)
         ventana.DataGridView1.CurrentCell = ventana.DataGridView1.Rows(fila).Cells(1)
         GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
             Invoke(ventana.DataGridView1, {New DataGridViewCellEventArgs(1, fila)})
+    End Sub
+
+    Private Shared Sub DosLecturasElMismoDia()
+        NuevaBase({#12/10/2026#, 12.0, 7.0, 70.0, 97.0}, {#12/10/2026#, 13.0, 8.0, 72.0, 96.0}, {#12/11/2026#, 11.5, 6.5, 65.0, 95.0})
     End Sub
 
     Private Shared Function Fila(ventana As Tension.Form1, i As Integer) As Object()
@@ -66,7 +73,7 @@ Public Class Lecturas
 
     <Fact>
     Public Sub ModificarReescribeSoloLaLecturaClicada()
-        NuevaBase({#12/10/2026#, 12.0, 7.0, 70.0, 97.0}, {#12/10/2026#, 13.0, 8.0, 72.0, 96.0}, {#12/11/2026#, 11.5, 6.5, 65.0, 95.0})
+        DosLecturasElMismoDia()
         Dim ventana = Abrir()
         Clicar(ventana, 1)
         ventana.sistolica_tb.Text = "15"
@@ -82,7 +89,7 @@ Public Class Lecturas
 
     <Fact>
     Public Sub BorrarQuitaSoloLaLecturaClicada()
-        NuevaBase({#12/10/2026#, 12.0, 7.0, 70.0, 97.0}, {#12/10/2026#, 13.0, 8.0, 72.0, 96.0}, {#12/11/2026#, 11.5, 6.5, 65.0, 95.0})
+        DosLecturasElMismoDia()
         Dim ventana = Abrir()
         Clicar(ventana, 0)
 
