@@ -1021,8 +1021,7 @@ Public Class Form1
 
             MiAppEXCEL.ActiveWindow.WindowState = Excel.XlWindowState.xlMaximized
 
-            ' 6 is the value of DialogResult.Yes.
-            If control = 6 Then
+            If control = DialogResult.Yes Then
 
                 If System.IO.File.Exists(archivo) Then ' existe el archivo ?
 
