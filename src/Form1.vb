@@ -464,7 +464,7 @@ Public Class Form1
         ventana.Save("tension.png", Imaging.ImageFormat.Png)
 
         'Forma pantalla completa
-        Me.ImgPantalla.Image = CType(ventana, System.Drawing.Image)
+        Me.ImgPantalla.Image = ventana
 
         ' The second capture is taken after ImgPantalla shows the first, so the saved image
         ' includes that preview inside the window.
@@ -476,7 +476,7 @@ Public Class Form1
         ventana.Save("tension.png", Imaging.ImageFormat.Png)
 
         'Forma pantalla completa
-        Me.ImgPantalla.Image = CType(ventana, System.Drawing.Image)
+        Me.ImgPantalla.Image = ventana
         Dim Image As Image = ImgPantalla.Image
         ' This is the file the e-mail branch of captura_btn attaches. That branch takes no capture
         ' of its own, so it sends whatever was saved last, here or in the other branches.
@@ -517,11 +517,11 @@ Public Class Form1
         Me.fecha_tb.Visible = True
         ' A date's ToString uses the current culture, and modificar and borrar parse it back with
         ' CDate, so both must run under the same culture.
-        Me.fecha_tb.Text = Convert.ToString(Me.DataGridView1.Rows(e.RowIndex).Cells(0).Value.ToString)
-        Me.sistolica_tb.Text = Convert.ToString(Me.DataGridView1.Rows(e.RowIndex).Cells(1).Value.ToString)
-        Me.diastolica_tb.Text = Convert.ToString(Me.DataGridView1.Rows(e.RowIndex).Cells(2).Value.ToString)
-        Me.pulso_tb.Text = Convert.ToString(Me.DataGridView1.Rows(e.RowIndex).Cells(3).Value.ToString)
-        Me.saturacion_tb.Text = Convert.ToString(Me.DataGridView1.Rows(e.RowIndex).Cells(4).Value.ToString)
+        Me.fecha_tb.Text = Me.DataGridView1.Rows(e.RowIndex).Cells(0).Value.ToString
+        Me.sistolica_tb.Text = Me.DataGridView1.Rows(e.RowIndex).Cells(1).Value.ToString
+        Me.diastolica_tb.Text = Me.DataGridView1.Rows(e.RowIndex).Cells(2).Value.ToString
+        Me.pulso_tb.Text = Me.DataGridView1.Rows(e.RowIndex).Cells(3).Value.ToString
+        Me.saturacion_tb.Text = Me.DataGridView1.Rows(e.RowIndex).Cells(4).Value.ToString
 
         conexion.Close()
 
@@ -719,7 +719,7 @@ Public Class Form1
             ventana.Save("tension.png", Imaging.ImageFormat.Png)
 
             'Forma pantalla completa
-            Me.ImgPantalla.Image = CType(ventana, System.Drawing.Image)
+            Me.ImgPantalla.Image = ventana
 
             Threading.Thread.Sleep(500)
             SendKeys.SendWait("%{PRTSC}")
@@ -729,7 +729,7 @@ Public Class Form1
             ventana.Save("tension.png", Imaging.ImageFormat.Png)
 
             'Forma pantalla completa
-            Me.ImgPantalla.Image = CType(ventana, System.Drawing.Image)
+            Me.ImgPantalla.Image = ventana
             Dim Image2 As Image = ImgPantalla.Image
             Image2.Save("D:\Documentos\Escaneados\Informe_medico_infarto_2019\Tensión\tension.png")
 
@@ -863,7 +863,7 @@ Public Class Form1
                 ventana.Save("tension.png", Imaging.ImageFormat.Png)
 
                 'Forma pantalla completa
-                Me.ImgPantalla.Image = CType(ventana, System.Drawing.Image)
+                Me.ImgPantalla.Image = ventana
 
                 Threading.Thread.Sleep(500)
                 SendKeys.SendWait("%{PRTSC}")
@@ -873,7 +873,7 @@ Public Class Form1
                 ventana.Save("tension.png", Imaging.ImageFormat.Png)
 
                 'Forma pantalla completa
-                Me.ImgPantalla.Image = CType(ventana, System.Drawing.Image)
+                Me.ImgPantalla.Image = ventana
                 Dim Image1 As Image = ImgPantalla.Image
                 Image1.Save("D:\Documentos\Escaneados\Informe_medico_infarto_2019\Tensión\tension.png")
 
@@ -918,7 +918,7 @@ Public Class Form1
 
             For x As Integer = 1 To intColumnas
 
-                NWS.Cells(1, x) = MiGrid.Columns(x - 1).Name.ToString
+                NWS.Cells(1, x) = MiGrid.Columns(x - 1).Name
 
             Next
 
