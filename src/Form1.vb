@@ -477,10 +477,9 @@ Public Class Form1
 
         'Forma pantalla completa
         Me.ImgPantalla.Image = ventana
-        Dim Image As Image = ImgPantalla.Image
         ' This is the file the e-mail branch of captura_btn attaches. That branch takes no capture
         ' of its own, so it sends whatever was saved last, here or in the other branches.
-        Image.Save("D:\Documentos\Escaneados\Informe_medico_infarto_2019\Tensión\tension.png")
+        ImgPantalla.Image.Save("D:\Documentos\Escaneados\Informe_medico_infarto_2019\Tensión\tension.png")
 
     End Sub
 
@@ -730,8 +729,7 @@ Public Class Form1
 
             'Forma pantalla completa
             Me.ImgPantalla.Image = ventana
-            Dim Image2 As Image = ImgPantalla.Image
-            Image2.Save("D:\Documentos\Escaneados\Informe_medico_infarto_2019\Tensión\tension.png")
+            ImgPantalla.Image.Save("D:\Documentos\Escaneados\Informe_medico_infarto_2019\Tensión\tension.png")
 
             Dim APIId As String = "YOUR_API_ID"
 
@@ -874,8 +872,7 @@ Public Class Form1
 
                 'Forma pantalla completa
                 Me.ImgPantalla.Image = ventana
-                Dim Image1 As Image = ImgPantalla.Image
-                Image1.Save("D:\Documentos\Escaneados\Informe_medico_infarto_2019\Tensión\tension.png")
+                ImgPantalla.Image.Save("D:\Documentos\Escaneados\Informe_medico_infarto_2019\Tensión\tension.png")
 
             End If
 
@@ -936,8 +933,6 @@ Public Class Form1
             ' This range is taken from UsedRange after the data is written, so it spans the header
             ' and every exported row.
             Dim Rango As Excel.Range = NWS.Range(NWS.Cells(1, 1), NWS.Cells(NWS.UsedRange.Rows.Count, NWS.UsedRange.Columns.Count)) ' Rango de Excel a evaluar
-
-            Dim intUltimaFila As Integer = NWS.Rows.Count
 
             NWS.Name = "HISTÓRICO TENSIÓN"
 
