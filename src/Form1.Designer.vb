@@ -57,7 +57,7 @@ Partial Class Form1
         Me.pulsa_lbl = New System.Windows.Forms.Label()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.GRÁFICADEEVOLUCIÓNToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PASARAEXCELToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.sistomin_lbl = New System.Windows.Forms.Label()
         Me.diastomin_lbl = New System.Windows.Forms.Label()
         Me.pulsomin_lbl = New System.Windows.Forms.Label()
@@ -411,7 +411,7 @@ Partial Class Form1
         'MenuStrip1
         '
         Me.MenuStrip1.BackColor = System.Drawing.Color.LightSalmon
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GRÁFICADEEVOLUCIÓNToolStripMenuItem, Me.ToolStripMenuItem1})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GRÁFICADEEVOLUCIÓNToolStripMenuItem, Me.PASARAEXCELToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(1008, 28)
@@ -430,15 +430,15 @@ Partial Class Form1
         Me.GRÁFICADEEVOLUCIÓNToolStripMenuItem.Size = New System.Drawing.Size(223, 24)
         Me.GRÁFICADEEVOLUCIÓNToolStripMenuItem.Text = "GRÁFICA DE EVOLUCIÓN"
         '
-        'ToolStripMenuItem1
+        'PASARAEXCELToolStripMenuItem
         '
-        Me.ToolStripMenuItem1.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
-        Me.ToolStripMenuItem1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
-        Me.ToolStripMenuItem1.Font = New System.Drawing.Font("Alliance", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ToolStripMenuItem1.ForeColor = System.Drawing.Color.Maroon
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(149, 24)
-        Me.ToolStripMenuItem1.Text = "PASAR A EXCEL"
+        Me.PASARAEXCELToolStripMenuItem.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.PASARAEXCELToolStripMenuItem.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.PASARAEXCELToolStripMenuItem.Font = New System.Drawing.Font("Alliance", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.PASARAEXCELToolStripMenuItem.ForeColor = System.Drawing.Color.Maroon
+        Me.PASARAEXCELToolStripMenuItem.Name = "PASARAEXCELToolStripMenuItem"
+        Me.PASARAEXCELToolStripMenuItem.Size = New System.Drawing.Size(149, 24)
+        Me.PASARAEXCELToolStripMenuItem.Text = "PASAR A EXCEL"
         '
         'sistomin_lbl
         '
@@ -676,6 +676,6 @@ Partial Class Form1
     Friend WithEvents whatsapp_cbox As System.Windows.Forms.CheckBox
     Friend WithEvents IMPRIMIRBDToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PASARAEXCELToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
 End Class

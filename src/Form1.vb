@@ -888,7 +888,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
+    Private Sub PASARAEXCELToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PASARAEXCELToolStripMenuItem.Click
 
         DataGridAExcel(DataGridView1)
 
